@@ -524,6 +524,7 @@ Public Class Form1
     End Sub
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         AddHandler TextBox1.KeyPress, AddressOf Me.mixedcontrols_keypress
+        AddHandler PrintDocument1.PrintPage, AddressOf Disp_print2.print_page
         F1 = Me
         Lkey = "09187"
         ' The cfg file stores these twelve boxes in this index order, followed by the four font
