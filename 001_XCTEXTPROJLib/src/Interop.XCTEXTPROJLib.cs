@@ -489,20 +489,107 @@ namespace XCTEXTPROJLib
     {
         
         /// <summary>
+        /// The control's stock Font property, read and written through an IFontDisp.
+        /// </summary>
+        [DispId(-512)]
+        stdole.IFontDisp Font { get; set; }
+        
+        /// <summary>
         /// DispId -512 is the standard OLE Automation DISPID_FONT, so this sets the control's stock
         /// Font property through an IFontDisp.
         /// </summary>
         [DispId(-512)]
         void let_Font([In()] [MarshalAs(UnmanagedType.Interface)] [ComAliasName("stdole.IFontDisp")] stdole.IFontDisp ppFont);
         
+        [DispId(1)]
+        int HWND { get; }
+        
+        [DispId(2)]
+        string Text { get; set; }
+        
+        [DispId(3)]
+        int Length { get; set; }
+        
+        [DispId(4)]
+        int Appearance { get; set; }
+        
+        [DispId(5)]
+        int AlignmentV { get; set; }
+        
+        [DispId(6)]
+        uint BackColor { get; set; }
+        
+        [DispId(7)]
+        uint ForeColor { get; set; }
+        
+        [DispId(8)]
+        uint FocusBackColor { get; set; }
+        
+        [DispId(9)]
+        int BorderStyle { get; set; }
+        
+        [DispId(10)]
+        int BorderWidth { get; set; }
+        
+        [DispId(11)]
+        uint BorderColor { get; set; }
+        
+        [DispId(12)]
+        int AllSelectWithFocus { get; set; }
+        
+        [DispId(13)]
+        int IMEMode { get; set; }
+        
+        [DispId(14)]
+        int UseComposition { get; set; }
+        
+        [DispId(15)]
+        uint CaretBackColor { get; set; }
+        
+        [DispId(16)]
+        uint CaretForeColor { get; set; }
+        
+        [DispId(17)]
+        uint SelectBackColor { get; set; }
+        
+        [DispId(18)]
+        uint SelectForeColor { get; set; }
+        
+        [DispId(19)]
+        int Enabled { get; set; }
+        
         [DispId(20)]
         void SetMoveKeyEx([In()] int UpKey, [In()] int DownKey);
+        
+        [DispId(21)]
+        int InputModeWithFocus { get; set; }
         
         [DispId(22)]
         void SetEnterKey([In()] int EnterKey);
         
+        [DispId(23)]
+        int SelStart { get; set; }
+        
+        [DispId(24)]
+        int SelLength { get; set; }
+        
+        [DispId(25)]
+        string SelText { get; set; }
+        
+        [DispId(26)]
+        string UserTag { get; set; }
+        
         [DispId(27)]
         void SetAutoFocus([In()] int AutoFucus);
+        
+        [DispId(28)]
+        int IMESentence { get; set; }
+        
+        [DispId(29)]
+        int IMESubMode { get; set; }
+        
+        [DispId(30)]
+        int UseAnsiLength { get; set; }
     }
     
     [ComImport()]
@@ -541,6 +628,37 @@ namespace XCTEXTPROJLib
         void Change();
     }
     
+    /// <summary>
+    /// The events of _IxcTextEvents as .NET events; the runtime serves them through
+    /// _IxcTextEvents_EventProvider.
+    /// </summary>
+    [ComEventInterface(typeof(_IxcTextEvents), typeof(_IxcTextEvents_EventProvider))]
+    [ComVisible(false)]
+    [TypeLibType(TypeLibTypeFlags.FHidden)]
+    public interface _IxcTextEvents_Event
+    {
+        
+        event _IxcTextEvents_NotifyCompositionEventHandler NotifyComposition;
+        
+        event _IxcTextEvents_KeyDownEventHandler KeyDown;
+        
+        event _IxcTextEvents_KeyUpEventHandler KeyUp;
+        
+        event _IxcTextEvents_KeyPressEventHandler KeyPress;
+        
+        event _IxcTextEvents_ChangeEventHandler Change;
+    }
+    
+    /// <summary>
+    /// The coclass interface: the control's members and its events, created as xcTextClass.
+    /// </summary>
+    [ComImport()]
+    [Guid("28C5848C-AA38-11D3-9801-08001F06689C")]
+    [CoClass(typeof(xcTextClass))]
+    public interface xcText : IxcText, _IxcTextEvents_Event
+    {
+    }
+    
     [ComVisible(false)]
     public delegate void _IxcTextEvents_ChangeEventHandler();
     
@@ -564,15 +682,109 @@ namespace XCTEXTPROJLib
     public class xcTextClass : IxcText, xcText, _IxcTextEvents_Event
     {
         [DispId(-512)]
+        public virtual extern stdole.IFontDisp Font { get; set; }
+        
+        [DispId(-512)]
         public virtual extern void let_Font([In()] [MarshalAs(UnmanagedType.Interface)] [ComAliasName("stdole.IFontDisp")] stdole.IFontDisp ppFont);
+        
+        [DispId(1)]
+        public virtual extern int HWND { get; }
+        
+        [DispId(2)]
+        public virtual extern string Text { get; set; }
+        
+        [DispId(3)]
+        public virtual extern int Length { get; set; }
+        
+        [DispId(4)]
+        public virtual extern int Appearance { get; set; }
+        
+        [DispId(5)]
+        public virtual extern int AlignmentV { get; set; }
+        
+        [DispId(6)]
+        public virtual extern uint BackColor { get; set; }
+        
+        [DispId(7)]
+        public virtual extern uint ForeColor { get; set; }
+        
+        [DispId(8)]
+        public virtual extern uint FocusBackColor { get; set; }
+        
+        [DispId(9)]
+        public virtual extern int BorderStyle { get; set; }
+        
+        [DispId(10)]
+        public virtual extern int BorderWidth { get; set; }
+        
+        [DispId(11)]
+        public virtual extern uint BorderColor { get; set; }
+        
+        [DispId(12)]
+        public virtual extern int AllSelectWithFocus { get; set; }
+        
+        [DispId(13)]
+        public virtual extern int IMEMode { get; set; }
+        
+        [DispId(14)]
+        public virtual extern int UseComposition { get; set; }
+        
+        [DispId(15)]
+        public virtual extern uint CaretBackColor { get; set; }
+        
+        [DispId(16)]
+        public virtual extern uint CaretForeColor { get; set; }
+        
+        [DispId(17)]
+        public virtual extern uint SelectBackColor { get; set; }
+        
+        [DispId(18)]
+        public virtual extern uint SelectForeColor { get; set; }
+        
+        [DispId(19)]
+        public virtual extern int Enabled { get; set; }
         
         [DispId(20)]
         public virtual extern void SetMoveKeyEx([In()] int UpKey, [In()] int DownKey);
         
+        [DispId(21)]
+        public virtual extern int InputModeWithFocus { get; set; }
+        
         [DispId(22)]
         public virtual extern void SetEnterKey([In()] int EnterKey);
         
+        [DispId(23)]
+        public virtual extern int SelStart { get; set; }
+        
+        [DispId(24)]
+        public virtual extern int SelLength { get; set; }
+        
+        [DispId(25)]
+        public virtual extern string SelText { get; set; }
+        
+        [DispId(26)]
+        public virtual extern string UserTag { get; set; }
+        
         [DispId(27)]
         public virtual extern void SetAutoFocus([In()] int AutoFucus);
+        
+        [DispId(28)]
+        public virtual extern int IMESentence { get; set; }
+        
+        [DispId(29)]
+        public virtual extern int IMESubMode { get; set; }
+        
+        [DispId(30)]
+        public virtual extern int UseAnsiLength { get; set; }
+        
+        public virtual extern event _IxcTextEvents_ChangeEventHandler Change;
+        
+        public virtual extern event _IxcTextEvents_KeyPressEventHandler KeyPress;
+        
+        public virtual extern event _IxcTextEvents_KeyUpEventHandler KeyUp;
+        
+        public virtual extern event _IxcTextEvents_KeyDownEventHandler KeyDown;
+        
+        public virtual extern event _IxcTextEvents_NotifyCompositionEventHandler NotifyComposition;
     }
 }

@@ -50,7 +50,6 @@ Public Class Form2
                 End If
             Next
             FileClose(sid)
-            MsgBox(TextBox1.Text + ".csv を登録しました")
         Catch ex As Exception
             MsgBox(ex.Message + ":保存エラー")
         End Try
