@@ -591,10 +591,10 @@ Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' Text properties passed ByRef are copied back into the boxes only when this method returns.
-    ''' The dialog limits sizes to 5 through 18.
+    ''' The chosen size and font name go into the boxes before the settings are saved. The dialog
+    ''' limits sizes to 5 through 18.
     ''' </summary>
-    Private Sub fontdlg(ByRef fsize As String, ByRef fontname As String)
+    Private Sub fontdlg(ByVal fsize As TextBox, ByVal fontname As TextBox)
         fd.MaxSize = 18
         fd.MinSize = 5
         fd.FontMustExist = True
@@ -606,28 +606,28 @@ Public Class Form1
         Dim dres As DialogResult
         dres = fd.ShowDialog
         If dres <> DialogResult.Cancel Then
-            fsize = fd.Font.Size.ToString
-            fontname = fd.Font.Name
+            fsize.Text = fd.Font.Size.ToString
+            fontname.Text = fd.Font.Name
             shosikihozon()
         End If
     End Sub
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
-        fontdlg(TextBox4.Text, TextBox13.Text)
+        fontdlg(TextBox4, TextBox13)
     End Sub
 
     Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
-        fontdlg(TextBox6.Text, TextBox14.Text)
+        fontdlg(TextBox6, TextBox14)
 
     End Sub
 
     Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
-        fontdlg(TextBox7.Text, TextBox16.Text)
+        fontdlg(TextBox7, TextBox16)
 
     End Sub
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
-        fontdlg(TextBox11.Text, TextBox15.Text)
+        fontdlg(TextBox11, TextBox15)
     End Sub
 
     Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged

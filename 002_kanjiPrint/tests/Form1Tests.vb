@@ -62,6 +62,17 @@ Public Class Form1Tests
         Assert.Equal(expected, File.ReadAllLines("練習.cfg"))
     End Sub
 
+    <Fact>
+    Public Sub AFontButtonPutsTheChosenFontInItsBoxesAndSavesIt()
+        Start("練習", "字,じ")
+        Using New Dialogs
+            form.Button6.PerformClick()
+        End Using
+        Assert.NotEqual("ＭＳ ゴシック", form.TextBox13.Text)
+        Dim saved As String() = File.ReadAllLines("練習.cfg")
+        Assert.Equal({"12", form.TextBox13.Text}, {saved(3), saved(12)})
+    End Sub
+
     ' The rules the sheets rest on.
 
     <Fact>
@@ -137,7 +148,7 @@ Public Class Form1Tests
     <Fact>
     Public Sub ALineWithoutACommaIsReportedWithItsNumber()
         Start("練習", "字,じ", "漢字かんじ")
-        Using shown As New Messages
+        Using shown As New Dialogs
             form.kanjikaku(New Surface, 1)
             Assert.Contains(" 2番目のデータに間違いがあります", shown.Texts.Single())
         End Using

@@ -4,7 +4,7 @@ Public Class Form2Tests
     ''' <summary>Opens 問題登録 from Form1's menu and registers a set there.</summary>
     Private Function Register(ByVal data As String, ByVal ParamArray lines() As String) As Form2
         Start("練習", "字,じ").MenuItem2.PerformClick()
-        Dim f2 As Form2 = Application.OpenForms.OfType(Of Form2)().Single(Function(f) f.Visible)
+        Dim f2 As Form2 = Application.OpenForms.OfType(Of Form2)().Last(Function(f) f.Visible)
         f2.TextBox1.Text = data
         f2.TextBox2.Text = String.Join(vbCrLf, lines)
         f2.Button1.PerformClick()
@@ -34,7 +34,7 @@ Public Class Form2Tests
 
     <Fact>
     Public Sub WithoutADataNameNothingIsWritten()
-        Using shown As New Messages
+        Using shown As New Dialogs
             Register("", "字,じ").Close()
             Assert.Equal({"データ名を指定してください"}, shown.Texts)
         End Using

@@ -33,9 +33,10 @@ Public Class Surface
 End Class
 
 ''' <summary>
-''' Closes each message box that the code under test shows on this thread, and keeps its text.
+''' Answers each dialog that the code under test shows on this thread: a message box is closed and
+''' its text kept, any other dialog is answered OK.
 ''' </summary>
-Public Class Messages
+Public Class Dialogs
     Implements IDisposable
     Private WithEvents timer As New Timer With {.Interval = 100}
     Public ReadOnly Texts As New List(Of String)
@@ -44,9 +45,13 @@ Public Class Messages
         timer.Start()
     End Sub
     Private Sub timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles timer.Tick
-        For Each box As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "MessageBoxForm").ToList()
-            Texts.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
-            box.Close()
+        For Each dialog As Form In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+            If dialog.GetType().Name = "MessageBoxForm" Then
+                Texts.Add(dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(dialog))
+                dialog.Close()
+            Else
+                dialog.Controls.OfType(Of Button).First(Function(b) b.Text = "OK").PerformClick()
+            End If
         Next
     End Sub
     Public Sub Dispose() Implements IDisposable.Dispose
