@@ -6,6 +6,15 @@ Public Class Form1Tests
     ' The jobs.
 
     <Fact>
+    Public Sub AtStartTheSettingsLoadFromDefaultsetCfg()
+        File.WriteAllLines("defaultset.cfg", {"3", "9", "30", "8", "13", "5", "2", "10", "30", "11", "11", "6", "A", "B", "C", "D"})
+        Start("練習", "字,じ")
+        ' Mono raises Activated only under a window manager, so the test activates the form as one does.
+        GetType(Form).GetMethod("OnActivated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {EventArgs.Empty})
+        Assert.Equal({"3", "9", "A"}, {form.TextBox1.Text, form.TextBox2.Text, form.TextBox13.Text})
+    End Sub
+
+    <Fact>
     Public Sub RedisplayPreviewsTheWriteTheKanjiSheet()
         Start("練習", "漢字,かんじ").Button2.PerformClick()
         Dim picture As Bitmap = form.Disp_print2.PictureBox1.Image
