@@ -167,9 +167,9 @@ namespace XCTEXTPROJLib
             try
             {
                 int count;
-                // This assumes an add_ call came first; if no handler was ever added, or the last
-                // one was already removed, the list is null here.
-                count = this.m_aEventSinkHelpers.Count;
+                // If no handler was ever added, or the last one was already removed, the list is
+                // null here and there is nothing to remove.
+                count = ((this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count);
                 int index;
                 index = 0;
                 if ((0 < count))
@@ -243,7 +243,7 @@ namespace XCTEXTPROJLib
             try
             {
                 int count;
-                count = this.m_aEventSinkHelpers.Count;
+                count = ((this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count);
                 int index;
                 index = 0;
                 if ((0 < count))
@@ -305,7 +305,7 @@ namespace XCTEXTPROJLib
             try
             {
                 int count;
-                count = this.m_aEventSinkHelpers.Count;
+                count = ((this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count);
                 int index;
                 index = 0;
                 if ((0 < count))
@@ -367,7 +367,7 @@ namespace XCTEXTPROJLib
             try
             {
                 int count;
-                count = this.m_aEventSinkHelpers.Count;
+                count = ((this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count);
                 int index;
                 index = 0;
                 if ((0 < count))
@@ -429,7 +429,7 @@ namespace XCTEXTPROJLib
             try
             {
                 int count;
-                count = this.m_aEventSinkHelpers.Count;
+                count = ((this.m_aEventSinkHelpers == null) ? 0 : this.m_aEventSinkHelpers.Count);
                 int index;
                 index = 0;
                 if ((0 < count))

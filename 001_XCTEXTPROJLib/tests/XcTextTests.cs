@@ -82,6 +82,13 @@ public class XcTextTests
         Assert.Equal(new[] { 2 }, cp.Sinks.Keys);
 
         events.Change -= second;
+        // Removing a handler after the last one is gone, or before any was added, changes nothing.
+        events.Change -= second;
+        _IxcTextEvents_Event fresh = new _IxcTextEvents_EventProvider(cp);
+        fresh.KeyPress -= (ref int key) => { };
+        fresh.KeyUp -= (code, shift) => { };
+        fresh.KeyDown -= (code, shift) => { };
+        fresh.NotifyComposition -= text => { };
         events.Change += first;
         Assert.Equal(2, cp.Found);
         Assert.Equal(new[] { 3 }, cp.Sinks.Keys);

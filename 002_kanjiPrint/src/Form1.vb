@@ -17,11 +17,11 @@ Public Class Form1
     End Sub
     ''' <summary>
     ''' Every error is swallowed. On a short file, boxes read before the failure keep their new
-    ''' values and the rest stay unchanged.
+    ''' values and the rest stay unchanged; the file is closed either way.
     ''' </summary>
     Private Sub setload(ByVal fname)
+        Dim sid As Integer = FreeFile()
         Try
-            Dim sid As Integer = FreeFile()
             Dim tmp As String
             FileOpen(sid, fname, OpenMode.Input)
             Dim i As Integer
@@ -33,8 +33,9 @@ Public Class Form1
             TextBox14.Text = LineInput(sid)
             TextBox15.Text = LineInput(sid)
             TextBox16.Text = LineInput(sid)
-            FileClose(sid)
         Catch ex As Exception
+        Finally
+            FileClose(sid)
         End Try
     End Sub
     ''' <summary>
@@ -86,7 +87,7 @@ Public Class Form1
             Dim bun(50) As String
             Dim fonksize As Single = 46.2 * bai
             Dim fname As String = filelist1.ComboBox1.Text
-            setload(fname.Replace(".csv", ".cfg"))
+            setload(IO.Path.ChangeExtension(fname, ".cfg"))
             Dim kanjibrush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
             ' In this drill, kanji use TextBox7 and TextBox16, while kana use TextBox11 and
             ' TextBox15.
@@ -199,7 +200,7 @@ Public Class Form1
                         Do
                             yob = yob + 1
                             yo1 = Mid(yomisho, yob, 1)
-                        Loop While ko1 <> yo1
+                        Loop While ko1 <> yo1 And yob <= Len(yomisho)
                         ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
                     Else
                         ' This centres the larger kanji font in the column. With sizes 11 and 6, x
@@ -256,7 +257,7 @@ Public Class Form1
         Try
             Dim bun(50) As String
             Dim fname As String = filelist1.ComboBox1.Text
-            setload(fname.Replace(".csv", ".cfg"))
+            setload(IO.Path.ChangeExtension(fname, ".cfg"))
             Dim kanjibrush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
             Dim kanji_font As System.Drawing.Font = New System.Drawing.Font(TextBox13.Text, Val(TextBox4.Text) * bai)
             Dim kanashi_font As System.Drawing.Font = New System.Drawing.Font(TextBox14.Text, Val(TextBox6.Text) * bai)
@@ -356,7 +357,7 @@ Public Class Form1
                             End If
                             yob = yob + 1
                             yo1 = Mid(yomisho, yob, 1)
-                        Loop While (ko1 <> yo1 Or (ko1 = yo1 And nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) <> ko1 And hiraf(nextkanji(kansho, kba + 1)) = True))
+                        Loop While (ko1 <> yo1 Or (ko1 = yo1 And nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) <> ko1 And hiraf(nextkanji(kansho, kba + 1)) = True)) And yob <= Len(yomisho)
                         ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
                     ElseIf hiraf(ko1) = True Then
                         ' Two kana in a row, where the second does not sit at the reading pointer,
@@ -548,9 +549,13 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-        ' This runs on every activation, not only at start-up, so unsaved box edits revert to
-        ' defaultset.cfg whenever the form regains focus.
-        setload("defaultset.cfg")
+        ' defaultset.cfg is loaded at the first activation only, so unsaved box edits survive
+        ' when the form regains focus.
+        Static loaded As Boolean
+        If Not loaded Then
+            setload("defaultset.cfg")
+            loaded = True
+        End If
 
     End Sub
 
@@ -586,7 +591,7 @@ Public Class Form1
     Private Sub shosikihozon()
         setsave("defaultset.cfg")
         If Filelist1.ComboBox1.Text <> "" Then
-            setsave(Filelist1.ComboBox1.Text.Replace(".csv", ".cfg"))
+            setsave(IO.Path.ChangeExtension(Filelist1.ComboBox1.Text, ".cfg"))
 
         End If
     End Sub

@@ -69,6 +69,14 @@ Public Class Form1Tests
         Dim expected As String() = {"2", "7", "30", "8", "13", "5", "2", "9", "30", "11", "11", "6", "ＭＳ ゴシック", "ＭＳ ゴシック", "ＭＳ ゴシック", "ＭＳ ゴシック"}
         Assert.Equal(expected, File.ReadAllLines("defaultset.cfg"))
         Assert.Equal(expected, File.ReadAllLines("練習.cfg"))
+        ' A data file with an upper-case extension keeps its lines, and its .cfg gives the boxes.
+        File.WriteAllLines("復習.CSV", {"字,じ"})
+        form.Filelist1.ComboBox1.Text = "復習.CSV"
+        Using New Dialogs
+            form.Button2.PerformClick()
+        End Using
+        Assert.Equal({"字,じ"}, File.ReadAllLines("復習.CSV"))
+        Assert.Equal("2", form.TextBox1.Text)
     End Sub
 
     <Fact>
@@ -102,6 +110,11 @@ Public Class Form1Tests
         ' Two boxes, each closed at the top and at the bottom since kana follow.
         Assert.Equal(8, sheet.Lines.Count)
         Assert.Equal(4, sheet.Lines.Where(Function(l) l(1) = l(3)).Count())
+        ' A kana of the word missing from its reading still ends the word.
+        File.WriteAllLines("練習.csv", {"読み方,よかた"})
+        sheet = New Surface
+        form.kanjikaku(sheet, 1)
+        Assert.Single(sheet.Find("み"))
     End Sub
 
     <Fact>
@@ -116,6 +129,11 @@ Public Class Form1Tests
         Assert.Contains(sheet.Find(")"), Function(d) Math.Abs(d.Y - 66.2) < 0.01)
         Assert.Equal(2, sheet.Find(")").Where(Function(d) d.X < 300).Select(Function(d) d.Y).Distinct().Count())
         Assert.Equal(2, sheet.Find("漢").Concat(sheet.Find("字")).Count())
+        ' A kana of the word missing from its reading still ends the word.
+        File.WriteAllLines("練習.csv", {"読み方,よかた"})
+        sheet = New Surface
+        form.kanjiyomi(sheet, 1)
+        Assert.Single(sheet.Find("み"))
     End Sub
 
     <Fact>
