@@ -22,12 +22,10 @@ Public Class Form1
     Private Sub setload(ByVal fname)
         Dim sid As Integer = FreeFile()
         Try
-            Dim tmp As String
             FileOpen(sid, fname, OpenMode.Input)
             Dim i As Integer
             For i = 0 To 11
-                tmp = LineInput(sid)
-                tx(i).Text = (tmp)
+                tx(i).Text = LineInput(sid)
             Next
             TextBox13.Text = LineInput(sid)
             TextBox14.Text = LineInput(sid)
@@ -53,11 +51,9 @@ Public Class Form1
         If empflg = False Then
             Try
                 Dim sid As Integer = FreeFile()
-                Dim tmp As String
                 FileOpen(sid, fname, OpenMode.Output)
                 For i = 0 To 11
-                    tmp = tx(i).Text
-                    Print(sid, tmp + vbNewLine)
+                    Print(sid, tx(i).Text + vbNewLine)
                 Next
                 Print(sid, TextBox13.Text + vbNewLine)
                 Print(sid, TextBox14.Text + vbNewLine)
@@ -86,7 +82,7 @@ Public Class Form1
         Try
             Dim bun(50) As String
             Dim fonksize As Single = 46.2 * bai
-            Dim fname As String = filelist1.ComboBox1.Text
+            Dim fname As String = Filelist1.ComboBox1.Text
             setload(IO.Path.ChangeExtension(fname, ".cfg"))
             Dim kanjibrush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
             ' In this drill, kanji use TextBox7 and TextBox16, while kana use TextBox11 and
@@ -94,18 +90,16 @@ Public Class Form1
             Dim yosuji_font As Font = New System.Drawing.Font(TextBox16.Text, Val(TextBox7.Text) * bai)
             Dim kanji_font As Font = New System.Drawing.Font(TextBox15.Text, Val(TextBox11.Text) * bai)
             Dim sf As Drawing.StringFormat = New Drawing.StringFormat
-            sf.FormatFlags = DirectCast(Drawing.StringFormatFlags.DirectionVertical, Drawing.StringFormatFlags)
+            sf.FormatFlags = Drawing.StringFormatFlags.DirectionVertical
             ' The surface is cleared only at scale 1.
             If bai = 1 Then
                 ob.Clear(System.Drawing.Color.White)
             End If
             Dim maxi As Integer = bun_load(bun, fname)
-            Dim kakko_size As Single = Val(TextBox12.Text) * bai
             Dim ai As Integer
             Dim xi, yi As Single
             Dim bunsho As String
             Dim xk As Single = 310 * bai '問題が書かれている段の位置
-            Dim orisu As Single = 6 '真ん中で改行
             Dim yk As Single = 20 * bai '最初の問題の上の部分のy座標
             Dim gsu As Single
             Dim tansu As Single
@@ -122,7 +116,6 @@ Public Class Form1
             ykankaku = Val(TextBox8.Text) * bai
             xkankaku = 500 * bai / tansu
             Dim moji_kan As Single = 1.5
-            Dim sd As String = Today
             Dim kenmei As String
             ' The data file name without .csv becomes the sheet title.
             If UCase(Microsoft.VisualBasic.Right(fname, 4)) = ".CSV" Then
@@ -256,24 +249,23 @@ Public Class Form1
         Dim a As Integer
         Try
             Dim bun(50) As String
-            Dim fname As String = filelist1.ComboBox1.Text
+            Dim fname As String = Filelist1.ComboBox1.Text
             setload(IO.Path.ChangeExtension(fname, ".cfg"))
             Dim kanjibrush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
             Dim kanji_font As System.Drawing.Font = New System.Drawing.Font(TextBox13.Text, Val(TextBox4.Text) * bai)
             Dim kanashi_font As System.Drawing.Font = New System.Drawing.Font(TextBox14.Text, Val(TextBox6.Text) * bai)
             Dim fonksize As Single = 46.2 * bai
             Dim sf As Drawing.StringFormat = New Drawing.StringFormat
-            sf.FormatFlags = DirectCast(Drawing.StringFormatFlags.DirectionVertical, Drawing.StringFormatFlags)
+            sf.FormatFlags = Drawing.StringFormatFlags.DirectionVertical
             If bai = 1 Then
                 ob.Clear(System.Drawing.Color.White)
             End If
             Dim maxi As Integer = bun_load(bun, fname)
             Dim wakusize As Single = Val(TextBox5.Text) * bai
             Dim ai As Integer
-            Dim xi, yi, yi0, yi1, yi2, yi3 As Single
+            Dim xi, yi As Single
             Dim bunsho As String
             Dim xk As Single = 310 * bai '問題が書かれている段の位置
-            Dim orisu As Single = 6 '真ん中で改行
             Dim yk As Single = 20 * bai '最初の問題の上の部分のy座標
             Dim gsu As Single
             Dim tansu As Single
@@ -288,7 +280,6 @@ Public Class Form1
             ykankaku = Val(TextBox3.Text) * bai
             xkankaku = 500 * bai / tansu
             Dim moji_kan As Single = 1.5
-            Dim sd As String = Today
             Dim kenmei As String
             If UCase(Microsoft.VisualBasic.Right(fname, 4)) = ".CSV" Then
                 kenmei = Microsoft.VisualBasic.Left(fname, Microsoft.VisualBasic.Len(fname) - 4)
@@ -543,8 +534,7 @@ Public Class Form1
         tx(9) = TextBox7
         tx(10) = TextBox12
         tx(11) = TextBox11
-        Dim fnt As New Font("@ＭＳ 明朝", 12)
-        fd.Font = fnt
+        fd.Font = New Font("@ＭＳ 明朝", 12)
 
     End Sub
 
@@ -608,9 +598,7 @@ Public Class Form1
         fd.ShowEffects = False
         fd.FixedPitchOnly = False
         fd.AllowVectorFonts = False
-        Dim dres As DialogResult
-        dres = fd.ShowDialog
-        If dres <> DialogResult.Cancel Then
+        If fd.ShowDialog <> DialogResult.Cancel Then
             fsize.Text = fd.Font.Size.ToString
             fontname.Text = fd.Font.Name
             shosikihozon()
