@@ -3,8 +3,6 @@ Imports System.Drawing.Printing
 Public Class Form1Tests
     Inherits InWorkingFolder
 
-    ' The jobs.
-
     <Fact>
     Public Sub AtStartTheSettingsLoadFromDefaultsetCfg()
         File.WriteAllLines("defaultset.cfg", {"3", "9", "30", "8", "13", "5", "2", "10", "30", "11", "11", "6", "A", "B", "C", "D"})
@@ -89,8 +87,6 @@ Public Class Form1Tests
         Dim saved As String() = File.ReadAllLines("練習.cfg")
         Assert.Equal({"12", form.TextBox13.Text}, {saved(3), saved(12)})
     End Sub
-
-    ' The rules the sheets rest on.
 
     <Fact>
     Public Sub KanjiGetBoxesWithTheReadingBesideAndKanaArePrinted()
