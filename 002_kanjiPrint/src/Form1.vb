@@ -85,10 +85,8 @@ Public Class Form1
             Dim fname As String = Filelist1.ComboBox1.Text
             setload(IO.Path.ChangeExtension(fname, ".cfg"))
             Dim kanjibrush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
-            ' In this drill, kanji use TextBox7 and TextBox16, while kana use TextBox11 and
-            ' TextBox15.
-            Dim yosuji_font As Font = New System.Drawing.Font(TextBox16.Text, Val(TextBox7.Text) * bai)
-            Dim kanji_font As Font = New System.Drawing.Font(TextBox15.Text, Val(TextBox11.Text) * bai)
+            Dim kanji_font As Font = New System.Drawing.Font(TextBox16.Text, Val(TextBox7.Text) * bai)
+            Dim hiragana_font As Font = New System.Drawing.Font(TextBox15.Text, Val(TextBox11.Text) * bai)
             Dim sf As Drawing.StringFormat = New Drawing.StringFormat
             sf.FormatFlags = Drawing.StringFormatFlags.DirectionVertical
             ' The surface is cleared only at scale 1.
@@ -125,8 +123,8 @@ Public Class Form1
             End If
             ' The title and 名前 sit one column right of the first question column, with the label
             ' halfway along the 500-unit span.
-            ob.DrawString(kenmei, yosuji_font, kanjibrush, xk + fonksize, yk, sf)
-            ob.DrawString("名前", yosuji_font, kanjibrush, xk + fonksize, yk + 500 * bai / 2, sf)
+            ob.DrawString(kenmei, kanji_font, kanjibrush, xk + fonksize, yk, sf)
+            ob.DrawString("名前", kanji_font, kanjibrush, xk + fonksize, yk + 500 * bai / 2, sf)
             sukasi(ob, bai, xk, yk, sf)
             ' Questions fill a column of gsu from right to left, then wrap to the next tier below.
             ' With the defaults gsu 10, ykankaku 30, tansu 2 and bai 1, index 13 lands at x = 310
@@ -140,12 +138,12 @@ Public Class Form1
                 ' ookii nudges the wider label to the right.
                 If a + 1 > 9 Then
                     bunsho = Microsoft.VisualBasic.Right(Str(a + 1), 2)
-                    ookii = kanji_font.Size / 5
+                    ookii = hiragana_font.Size / 5
                     '下で数が10以上のときは形を調節している
                 End If
                 ' The number is drawn without sf, so its digits stay horizontal.
-                ob.DrawString(bunsho, kanji_font, kanjibrush, xi + ookii, yi)
-                yi = (yk + (a \ gsu) * xkankaku + moji_kan * yosuji_font.Size)
+                ob.DrawString(bunsho, hiragana_font, kanjibrush, xi + ookii, yi)
+                yi = (yk + (a \ gsu) * xkankaku + moji_kan * kanji_font.Size)
 
 
                 '漢字　読み方の分割をfor文でループ処理している。
@@ -168,10 +166,10 @@ Public Class Form1
                     ko1 = Mid(kansho, kba, 1)
                     yo1 = Mid(yomisho, yob, 1)
                     If hiraf(ko1) = False Then
-                        moji_tate = yosuji_font.Size
+                        moji_tate = kanji_font.Size
 
                     Else
-                        moji_tate = kanji_font.Size
+                        moji_tate = hiragana_font.Size
                     End If
                     If ko1 = yo1 Then
                         ' When a kana repeats in the reading but not in the word, the first copy
@@ -182,10 +180,10 @@ Public Class Form1
                                 yo1 = Mid(yomisho, yob, 1)
                             Loop While (ko1 <> yo1 Or (ko1 = yo1 And nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) <> ko1))
                             If ko1 = yo1 Then
-                                ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
+                                ob.DrawString(ko1, hiragana_font, kanjibrush, xi, yi, sf)
                             End If
                         ElseIf nextkanji(yomisho, yob + 1) <> yo1 Or (nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) = ko1) Then
-                            ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
+                            ob.DrawString(ko1, hiragana_font, kanjibrush, xi, yi, sf)
                         Else
                             MsgBox(Str(a + 1) & "番目にエラー！想定外のデータがあります。他の適切な問題に変えてください。A")
                         End If
@@ -194,21 +192,21 @@ Public Class Form1
                             yob = yob + 1
                             yo1 = Mid(yomisho, yob, 1)
                         Loop While ko1 <> yo1 And yob <= Len(yomisho)
-                        ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
+                        ob.DrawString(ko1, hiragana_font, kanjibrush, xi, yi, sf)
                     Else
                         ' This centres the larger kanji font in the column. With sizes 11 and 6, x
                         ' moves left by (11-6)*1.5*1.2/2 = 4.5.
-                        xip = xi - (yosuji_font.Size - kanji_font.Size) * moji_kan * 1.2 / 2
+                        xip = xi - (kanji_font.Size - hiragana_font.Size) * moji_kan * 1.2 / 2
                         yip = yi
                         yi0 = moji_tate * 1.2
-                        ob.DrawString(ko1, yosuji_font, kanjibrush, xip, yi, sf)
+                        ob.DrawString(ko1, kanji_font, kanjibrush, xip, yi, sf)
                         ' A parenthesis opens at the first kanji of a word or at a kanji after
                         ' kana, so each run of consecutive kanji gets one pair.
                         If (kako = True And hiraf(ko1) = False) Or (kba = 1 And hiraf(ko1) = False) Then
                             kadokai = xip
                             kadoue = yip
                             kadosu = kba
-                            ob.DrawString("(", yosuji_font, kanjibrush, kadokai + yi0, kadoue - yosuji_font.Size * moji_kan * 0.4, sf)
+                            ob.DrawString("(", kanji_font, kanjibrush, kadokai + yi0, kadoue - kanji_font.Size * moji_kan * 0.4, sf)
                         End If
 
                         ' The last character drains the rest of the reading, so yob ends past it.
@@ -220,10 +218,10 @@ Public Class Form1
                             ' The parenthesis closes below the last kanji of the run. For example,
                             ' with size 11 and a run of two, it sits 1.8*11*1.5 = 29.7 below the
                             ' opening point.
-                            ob.DrawString(")", yosuji_font, kanjibrush, kadokai + yi0, kadoue + (kba - kadosu + 0.8) * yosuji_font.Size * moji_kan, sf)
+                            ob.DrawString(")", kanji_font, kanjibrush, kadokai + yi0, kadoue + (kba - kadosu + 0.8) * kanji_font.Size * moji_kan, sf)
                         End If
                         If hiraf(ko1) = False And hiraf(nextkanji(kansho, kba + 1)) = True Then
-                            ob.DrawString(")", yosuji_font, kanjibrush, kadokai + yi0, kadoue + (kba - kadosu + 0.8) * yosuji_font.Size * moji_kan, sf)
+                            ob.DrawString(")", kanji_font, kanjibrush, kadokai + yi0, kadoue + (kba - kadosu + 0.8) * kanji_font.Size * moji_kan, sf)
                         End If
 
                     End If
@@ -237,8 +235,8 @@ Public Class Form1
 
             Next
             kanjibrush.Dispose()
-            yosuji_font.Dispose()
             kanji_font.Dispose()
+            hiragana_font.Dispose()
             sf.Dispose()
         Catch ex As Exception
             MsgBox(ex.Message & " " & Str(a + 1) & "番目のデータに間違いがあります。カンマ忘れ、漢字とふりがなの対応の間違いを再確認してください。")
@@ -252,7 +250,7 @@ Public Class Form1
             Dim fname As String = Filelist1.ComboBox1.Text
             setload(IO.Path.ChangeExtension(fname, ".cfg"))
             Dim kanjibrush As System.Drawing.SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
-            Dim kanji_font As System.Drawing.Font = New System.Drawing.Font(TextBox13.Text, Val(TextBox4.Text) * bai)
+            Dim okurigana_font As System.Drawing.Font = New System.Drawing.Font(TextBox13.Text, Val(TextBox4.Text) * bai)
             Dim kanashi_font As System.Drawing.Font = New System.Drawing.Font(TextBox14.Text, Val(TextBox6.Text) * bai)
             Dim fonksize As Single = 46.2 * bai
             Dim sf As Drawing.StringFormat = New Drawing.StringFormat
@@ -286,8 +284,8 @@ Public Class Form1
             Else
                 kenmei = fname
             End If
-            ob.DrawString(kenmei, kanji_font, kanjibrush, xk + fonksize, yk, sf)
-            ob.DrawString("名前", kanji_font, kanjibrush, xk + fonksize, yk + 500 * bai / 2, sf)
+            ob.DrawString(kenmei, okurigana_font, kanjibrush, xk + fonksize, yk, sf)
+            ob.DrawString("名前", okurigana_font, kanjibrush, xk + fonksize, yk + 500 * bai / 2, sf)
             sukasi(ob, bai, xk, yk, sf)
             yomi_kanji_sousa = False
             For a = 0 To maxi - 1
@@ -301,7 +299,7 @@ Public Class Form1
                     '下で数が10以上のときは形を調節している
                 End If
                 ob.DrawString(bunsho, kanashi_font, kanjibrush, xi + ookii, yi)
-                yi = (yk + (a \ gsu) * xkankaku + moji_kan * kanji_font.Size)
+                yi = (yk + (a \ gsu) * xkankaku + moji_kan * okurigana_font.Size)
 
                 '漢字　読み方の分割をfor文でループ処理している。
                 ai = InStr(bun(a), ",")
@@ -319,7 +317,7 @@ Public Class Form1
                     If hiraf(ko1) = False Then
                         moji_tate = wakusize
                     Else
-                        moji_tate = kanji_font.Size
+                        moji_tate = okurigana_font.Size
                     End If
                     If ko1 = yo1 Then
                         If nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) <> ko1 Then
@@ -333,11 +331,11 @@ Public Class Form1
                                 yo1 = Mid(yomisho, yob, 1)
                             Loop While (ko1 <> yo1 Or (ko1 = yo1 And nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) <> ko1))
                             If ko1 = yo1 Then
-                                ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
+                                ob.DrawString(ko1, okurigana_font, kanjibrush, xi, yi, sf)
                             End If
                         ElseIf nextkanji(yomisho, yob + 1) <> yo1 Or (nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) = ko1) Then
                             '漢字
-                            ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
+                            ob.DrawString(ko1, okurigana_font, kanjibrush, xi, yi, sf)
                         Else
                             MsgBox(Str(a + 1) & "番目にエラー！想定外のデータがあります。他の適切な問題に変えてください。A")
                         End If
@@ -349,7 +347,7 @@ Public Class Form1
                             yob = yob + 1
                             yo1 = Mid(yomisho, yob, 1)
                         Loop While (ko1 <> yo1 Or (ko1 = yo1 And nextkanji(yomisho, yob + 1) = yo1 And nextkanji(kansho, kba + 1) <> ko1 And hiraf(nextkanji(kansho, kba + 1)) = True)) And yob <= Len(yomisho)
-                        ob.DrawString(ko1, kanji_font, kanjibrush, xi, yi, sf)
+                        ob.DrawString(ko1, okurigana_font, kanjibrush, xi, yi, sf)
                     ElseIf hiraf(ko1) = True Then
                         ' Two kana in a row, where the second does not sit at the reading pointer,
                         ' cannot be aligned. Only a message is shown, and the loop continues.
@@ -360,7 +358,7 @@ Public Class Form1
                         yipm = moji_tate * moji_kan     '殻棒の１マスを決める
                         ' This centres the box on the kanji. With the defaults 13 and 8, it moves
                         ' left by (13-8)*1.5/2 = 3.75.
-                        xip = xi - (wakusize - kanji_font.Size) * moji_kan / 2    '漢字を真ん中にする
+                        xip = xi - (wakusize - okurigana_font.Size) * moji_kan / 2    '漢字を真ん中にする
                         yip = yi + yipm * 0.07
                         If (yomi_kanji_sousa = True And hiraf(ko1) = False) Or (kba = 1 And hiraf(ko1) = False) Then
                             ' Consecutive kanji share one tall box. The first gets a top edge, the
@@ -406,7 +404,7 @@ Public Class Form1
                 Next
             Next
             kanjibrush.Dispose()
-            kanji_font.Dispose()
+            okurigana_font.Dispose()
             kanashi_font.Dispose()
             sf.Dispose()
         Catch ex As Exception
