@@ -40,35 +40,35 @@ namespace XCTEXTPROJLib
         /// KeyAscii is passed by reference, so a handler can change the value that goes back to the
         /// control once the call returns.
         /// </summary>
-        public void KeyPress(ref int a)
+        public void KeyPress(ref int KeyAscii)
         {
             if ((this.m_KeyPressDelegate != null))
             {
-                this.m_KeyPressDelegate(ref a);
+                this.m_KeyPressDelegate(ref KeyAscii);
             }
         }
         
-        public void KeyUp(int a, int b)
+        public void KeyUp(int KeyCode, int Shift)
         {
             if ((this.m_KeyUpDelegate != null))
             {
-                this.m_KeyUpDelegate(a, b);
+                this.m_KeyUpDelegate(KeyCode, Shift);
             }
         }
         
-        public void KeyDown(int a, int b)
+        public void KeyDown(int KeyCode, int Shift)
         {
             if ((this.m_KeyDownDelegate != null))
             {
-                this.m_KeyDownDelegate(a, b);
+                this.m_KeyDownDelegate(KeyCode, Shift);
             }
         }
         
-        public void NotifyComposition(string a)
+        public void NotifyComposition(string Composition)
         {
             if ((this.m_NotifyCompositionDelegate != null))
             {
-                this.m_NotifyCompositionDelegate(a);
+                this.m_NotifyCompositionDelegate(Composition);
             }
         }
         
@@ -100,29 +100,11 @@ namespace XCTEXTPROJLib
         /// </summary>
         private void Init()
         {
-            System.Runtime.InteropServices.UCOMIConnectionPoint tmp;
             System.Guid g;
-            g = new System.Guid(new byte[] {
-                    142,
-                    132,
-                    197,
-                    40,
-                    56,
-                    170,
-                    211,
-                    17,
-                    152,
-                    1,
-                    8,
-                    0,
-                    31,
-                    6,
-                    104,
-                    156});
-            // The connection point is chosen by the event interface id built above; the container
-            // has to expose that outgoing interface or no connection point is returned.
-            this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out tmp);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.UCOMIConnectionPoint)(tmp));
+            g = typeof(_IxcTextEvents).GUID;
+            // The connection point is chosen by the event interface id; the container has to
+            // expose that outgoing interface or no connection point is returned.
+            this.m_ConnectionPointContainer.FindConnectionPoint(ref g, out this.m_ConnectionPoint);
             // A new empty list replaces any earlier one; Init only runs while the connection point
             // is null, so it never drops live helpers.
             this.m_aEventSinkHelpers = new System.Collections.ArrayList();
@@ -144,16 +126,14 @@ namespace XCTEXTPROJLib
                 // Each added handler gets its own sink helper and its own Advise cookie, even when
                 // one helper could carry several delegates, so one handler is unadvised without
                 // touching the others.
-                _IxcTextEvents_SinkHelper tmp;
-                tmp = new _IxcTextEvents_SinkHelper();
-                int cookie;
+                _IxcTextEvents_SinkHelper helper;
+                helper = new _IxcTextEvents_SinkHelper();
                 // The helper is advised before its delegate is set, so an event that arrives in
                 // that gap reaches a helper whose delegate is still null and is skipped by the
                 // null check.
-                this.m_ConnectionPoint.Advise(tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_ChangeDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp);
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
+                helper.m_ChangeDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -178,19 +158,19 @@ namespace XCTEXTPROJLib
                     ; (index < count); 
                     index = (index + 1))
                     {
-                        _IxcTextEvents_SinkHelper tmp;
-                        tmp = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        _IxcTextEvents_SinkHelper helper;
+                        helper = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
                         // Only the first helper whose delegate equals the handler is removed; a
                         // handler added twice needs two remove calls, and a handler never added
                         // leaves everything unchanged.
-                        if (((tmp.m_ChangeDelegate != null) 
-                                    && tmp.m_ChangeDelegate.Equals(handler)))
+                        if (((helper.m_ChangeDelegate != null) 
+                                    && helper.m_ChangeDelegate.Equals(handler)))
                         {
                             // The entry is dropped from the list before Unadvise, so if Unadvise
                             // throws the helper is already gone from the list while the connection
                             // point may still hold it.
                             this.m_aEventSinkHelpers.RemoveAt(index);
-                            this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             // count is the size taken before RemoveAt, so count > 1 means at least
                             // one helper is still registered and the connection point must stay in
                             // place.
@@ -223,13 +203,11 @@ namespace XCTEXTPROJLib
                 {
                     this.Init();
                 }
-                _IxcTextEvents_SinkHelper tmp;
-                tmp = new _IxcTextEvents_SinkHelper();
-                int cookie;
-                this.m_ConnectionPoint.Advise(tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_KeyPressDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp);
+                _IxcTextEvents_SinkHelper helper;
+                helper = new _IxcTextEvents_SinkHelper();
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
+                helper.m_KeyPressDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -252,13 +230,13 @@ namespace XCTEXTPROJLib
                     ; (index < count); 
                     index = (index + 1))
                     {
-                        _IxcTextEvents_SinkHelper tmp;
-                        tmp = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
-                        if (((tmp.m_KeyPressDelegate != null) 
-                                    && tmp.m_KeyPressDelegate.Equals(handler)))
+                        _IxcTextEvents_SinkHelper helper;
+                        helper = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_KeyPressDelegate != null) 
+                                    && helper.m_KeyPressDelegate.Equals(handler)))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
-                            this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((count > 1))
                             {
                                 break;
@@ -285,13 +263,11 @@ namespace XCTEXTPROJLib
                 {
                     this.Init();
                 }
-                _IxcTextEvents_SinkHelper tmp;
-                tmp = new _IxcTextEvents_SinkHelper();
-                int cookie;
-                this.m_ConnectionPoint.Advise(tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_KeyUpDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp);
+                _IxcTextEvents_SinkHelper helper;
+                helper = new _IxcTextEvents_SinkHelper();
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
+                helper.m_KeyUpDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -314,13 +290,13 @@ namespace XCTEXTPROJLib
                     ; (index < count); 
                     index = (index + 1))
                     {
-                        _IxcTextEvents_SinkHelper tmp;
-                        tmp = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
-                        if (((tmp.m_KeyUpDelegate != null) 
-                                    && tmp.m_KeyUpDelegate.Equals(handler)))
+                        _IxcTextEvents_SinkHelper helper;
+                        helper = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_KeyUpDelegate != null) 
+                                    && helper.m_KeyUpDelegate.Equals(handler)))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
-                            this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((count > 1))
                             {
                                 break;
@@ -347,13 +323,11 @@ namespace XCTEXTPROJLib
                 {
                     this.Init();
                 }
-                _IxcTextEvents_SinkHelper tmp;
-                tmp = new _IxcTextEvents_SinkHelper();
-                int cookie;
-                this.m_ConnectionPoint.Advise(tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_KeyDownDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp);
+                _IxcTextEvents_SinkHelper helper;
+                helper = new _IxcTextEvents_SinkHelper();
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
+                helper.m_KeyDownDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -376,13 +350,13 @@ namespace XCTEXTPROJLib
                     ; (index < count); 
                     index = (index + 1))
                     {
-                        _IxcTextEvents_SinkHelper tmp;
-                        tmp = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
-                        if (((tmp.m_KeyDownDelegate != null) 
-                                    && tmp.m_KeyDownDelegate.Equals(handler)))
+                        _IxcTextEvents_SinkHelper helper;
+                        helper = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_KeyDownDelegate != null) 
+                                    && helper.m_KeyDownDelegate.Equals(handler)))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
-                            this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((count > 1))
                             {
                                 break;
@@ -409,13 +383,11 @@ namespace XCTEXTPROJLib
                 {
                     this.Init();
                 }
-                _IxcTextEvents_SinkHelper tmp;
-                tmp = new _IxcTextEvents_SinkHelper();
-                int cookie;
-                this.m_ConnectionPoint.Advise(tmp, out cookie);
-                tmp.m_dwCookie = cookie;
-                tmp.m_NotifyCompositionDelegate = handler;
-                this.m_aEventSinkHelpers.Add(tmp);
+                _IxcTextEvents_SinkHelper helper;
+                helper = new _IxcTextEvents_SinkHelper();
+                this.m_ConnectionPoint.Advise(helper, out helper.m_dwCookie);
+                helper.m_NotifyCompositionDelegate = handler;
+                this.m_aEventSinkHelpers.Add(helper);
             }
             finally
             {
@@ -438,13 +410,13 @@ namespace XCTEXTPROJLib
                     ; (index < count); 
                     index = (index + 1))
                     {
-                        _IxcTextEvents_SinkHelper tmp;
-                        tmp = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
-                        if (((tmp.m_NotifyCompositionDelegate != null) 
-                                    && tmp.m_NotifyCompositionDelegate.Equals(handler)))
+                        _IxcTextEvents_SinkHelper helper;
+                        helper = ((_IxcTextEvents_SinkHelper)(this.m_aEventSinkHelpers[index]));
+                        if (((helper.m_NotifyCompositionDelegate != null) 
+                                    && helper.m_NotifyCompositionDelegate.Equals(handler)))
                         {
                             this.m_aEventSinkHelpers.RemoveAt(index);
-                            this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                            this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                             if ((count > 1))
                             {
                                 break;

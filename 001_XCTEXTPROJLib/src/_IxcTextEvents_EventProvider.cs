@@ -51,9 +51,9 @@ namespace XCTEXTPROJLib
             {
                 if ((this.m_ConnectionPoint != null))
                 {
-                    foreach (_IxcTextEvents_SinkHelper tmp in this.m_aEventSinkHelpers)
+                    foreach (_IxcTextEvents_SinkHelper helper in this.m_aEventSinkHelpers)
                     {
-                        this.m_ConnectionPoint.Unadvise(tmp.m_dwCookie);
+                        this.m_ConnectionPoint.Unadvise(helper.m_dwCookie);
                     }
                     this.m_ConnectionPoint = null;
                     this.m_aEventSinkHelpers = null;
